@@ -81,7 +81,7 @@ Public Class Form1
         If myarray Is Nothing Then Exit Sub
         ' Append mode adds to an existing output file instead of replacing it. Running twice gives
         ' the joined data twice.
-        outputfs = New FileStream(TextBoxOuputFolder.Text & "\" & ComboBoxOutputFileName.Text, FileMode.Append)
+        outputfs = New FileStream(TextBoxOuputFolder.Text & Path.DirectorySeparatorChar & ComboBoxOutputFileName.Text, FileMode.Append)
 
         ' Write data to the file using a BinaryWriter object. 
         Dim outputBinFile As New BinaryWriter(outputfs)
@@ -107,7 +107,7 @@ Public Class Form1
                     Loop
                     fs1.Close()
                 Else
-                    MsgBox("File " & myarray(i) & " o not exist.")
+                    MsgBox("File " & myarray(i) & " do not exist.")
                 End If
 
             Catch ex As Exception
@@ -128,9 +128,10 @@ Public Class Form1
         Dim outputfn As String
 
         If myarray Is Nothing Then Exit Sub
-        outputfn = TextBoxOuputFolder.Text & "\" & ComboBoxOutputFileName.Text
+        outputfn = TextBoxOuputFolder.Text & Path.DirectorySeparatorChar & ComboBoxOutputFileName.Text
         ' AppendText creates the file if it is missing and otherwise appends to it.
         sw = File.AppendText(outputfn)
+        sw.NewLine = vbCrLf
 
         For i = 0 To myarray.GetUpperBound(0)
             sr = File.OpenText(myarray(i))
@@ -232,7 +233,7 @@ lab1:
             For i = 0 To myarray.Length - 1
                 ' Mid is 1-based and LastIndexOf is 0-based. For "c:\data\a.000", nn = 7 and Mid
                 ' from 9 gives "a.000".
-                nn = myarray(i).LastIndexOf("\")
+                nn = myarray(i).LastIndexOf(Path.DirectorySeparatorChar)
                 TextBoxFiles.AppendText(Mid(myarray(i), nn + 2) & vbCrLf)
             Next
         End If
@@ -279,9 +280,9 @@ lab1:
         DroppedThing = CType(e.Data.GetData(DataFormats.FileDrop), String())
         If myarray Is Nothing Then
             myarray = DroppedThing
-            ' Mid(s, 1, nn) keeps the nn characters before the last backslash: "c:\data\a.000"
+            ' Mid(s, 1, nn) keeps the nn characters before the last separator: "c:\data\a.000"
             ' gives "c:\data". The output folder is set only on the first drop into an empty list.
-            nn = DroppedThing(0).LastIndexOf("\")
+            nn = DroppedThing(0).LastIndexOf(Path.DirectorySeparatorChar)
             TextBoxOuputFolder.Text = Mid(DroppedThing(0), 1, nn)
         Else
             myarraylen = myarray.Length
