@@ -26,6 +26,7 @@ Public Class Form1
         rc = FolderBrowserDialog1.ShowDialog()
 
         If rc = Windows.Forms.DialogResult.OK Then
+            myarray = Nothing
             Labelnumber.Text = ""
             TextBoxFiles.Text = ""
             s = FolderBrowserDialog1.SelectedPath
@@ -87,6 +88,8 @@ Public Class Form1
         Dim outputBinFile As New BinaryWriter(outputfs)
 
         For i = 0 To myarray.GetUpperBound(0)
+            ' The output file is not joined into itself.
+            If myarray(i) = outputfs.Name Then Continue For
             Try
                 ' A missing file is reported and skipped, and the remaining files are still
                 ' joined.
@@ -112,6 +115,7 @@ Public Class Form1
 
             Catch ex As Exception
                 ' Any failure on one file is reported and the loop moves on to the next file.
+                If fs1 IsNot Nothing Then fs1.Close()
                 MsgBox("Cannot open file")
             End Try
         Next
@@ -134,14 +138,20 @@ Public Class Form1
         sw.NewLine = vbCrLf
 
         For i = 0 To myarray.GetUpperBound(0)
-            sr = File.OpenText(myarray(i))
-            ' ReadLine drops each line ending and WriteLine adds CRLF. Output lines always end in
-            ' CRLF, including a last line that had no ending.
-            Do While sr.Peek() >= 0
-                textline = sr.ReadLine()
-                sw.WriteLine(textline)
-            Loop
-            sr.Close()
+            If myarray(i) = Path.GetFullPath(outputfn) Then Continue For
+            Try
+                sr = File.OpenText(myarray(i))
+                ' ReadLine drops each line ending and WriteLine adds CRLF. Output lines always end in
+                ' CRLF, including a last line that had no ending.
+                Do While sr.Peek() >= 0
+                    textline = sr.ReadLine()
+                    sw.WriteLine(textline)
+                Loop
+                sr.Close()
+            Catch ex As Exception
+                If sr IsNot Nothing Then sr.Close()
+                MsgBox("Cannot open file")
+            End Try
         Next
         sw.Flush()
         sw.Close()

@@ -2,12 +2,14 @@ Imports System.IO
 Imports Xunit
 
 ' Each test drives Form1 as a user does: it sets the controls and clicks the buttons, so the
-' form's own handlers run. Jobs that open a dialog or end in a message box are tried by hand.
+' form's own handlers run. A timer answers the dialogs and message boxes with their default
+' button, as a user pressing Enter.
 Public Class FormTests
     Implements IDisposable
 
     Private ReadOnly form As New Form1()
     Private ReadOnly dir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+    Private WithEvents answer As New Timer With {.Interval = 100, .Enabled = True}
 
     Public Sub New()
         Directory.CreateDirectory(dir)
@@ -15,6 +17,7 @@ Public Class FormTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        answer.Dispose()
         form.Close()
         Directory.Delete(dir, True)
     End Sub
@@ -25,6 +28,12 @@ Public Class FormTests
 
     Private Sub Click(name As String)
         CType(Ctl(name), Button).PerformClick()
+    End Sub
+
+    Private Sub answer_Tick(sender As Object, e As EventArgs) Handles answer.Tick
+        For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(o) o IsNot form AndAlso o.AcceptButton IsNot Nothing).ToArray()
+            f.AcceptButton.PerformClick()
+        Next
     End Sub
 
     Private Function MakeFile(name As String, data As Byte()) As String
@@ -53,6 +62,19 @@ Public Class FormTests
                           "ComboBoxOutputFileName", "ComboBoxBinaryText", "ButtonCopy"}
             Assert.True(Ctl(name).Visible, name)
         Next
+    End Sub
+
+    <Fact>
+    Public Sub SelectFolderSetsBothFoldersAndDropsTheOldList()
+        Drop(MakeFile("a_r.000", {1}))
+        Dim other = Directory.CreateDirectory(Path.Combine(dir, "other")).FullName
+        Dim dialog = form.GetType().GetProperty("FolderBrowserDialog1", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(form)
+        CType(dialog, FolderBrowserDialog).SelectedPath = other
+        Click("Button1")
+        Assert.Equal(other, Ctl("TextBoxInputPath").Text)
+        Assert.Equal(other, Ctl("TextBoxOuputFolder").Text)
+        Assemble("Binary file")
+        Assert.False(File.Exists(Path.Combine(other, "All_r.000")))
     End Sub
 
     <Fact>
@@ -109,6 +131,13 @@ Public Class FormTests
         Assert.Equal(joined, File.ReadAllBytes(Path.Combine(outDir, "All_r.000")))
         Assemble("Binary file")
         Assert.Equal(joined.Concat(joined).ToArray(), File.ReadAllBytes(Path.Combine(outDir, "All_r.000")))
+
+        ' The output file in the list is not joined into itself.
+        Click("Buttonclear")
+        Drop(Path.Combine(dir, "b.000"))
+        Ctl("ComboBoxOutputFileName").Text = "b.000"
+        Assemble("Binary file")
+        Assert.Equal(small, File.ReadAllBytes(Path.Combine(dir, "b.000")))
     End Sub
 
     <Fact>
@@ -117,6 +146,15 @@ Public Class FormTests
              MakeFile("b.txt", Text.Encoding.ASCII.GetBytes("three" & vbCrLf)))
         Ctl("ComboBoxOutputFileName").Text = "All.txt"
         Assemble("ASCII file")
-        Assert.Equal("one" & vbCrLf & "two" & vbCrLf & "three" & vbCrLf, File.ReadAllText(Path.Combine(dir, "All.txt")))
+        Dim first = "one" & vbCrLf & "two" & vbCrLf & "three" & vbCrLf
+        Assert.Equal(first, File.ReadAllText(Path.Combine(dir, "All.txt")))
+
+        ' A missing file is reported and the output file is skipped; the rest is still joined.
+        Ctl("TextBoxInputPath").Text = dir
+        Ctl("ComboBoxTextPattern").Text = "*.txt"
+        Click("ButtonFileList")
+        File.Delete(Path.Combine(dir, "a.txt"))
+        Assemble("ASCII file")
+        Assert.Equal(first & "three" & vbCrLf, File.ReadAllText(Path.Combine(dir, "All.txt")))
     End Sub
 End Class
