@@ -132,13 +132,13 @@ Public Class Form1
         Dim outputfn As String
 
         If myarray Is Nothing Then Exit Sub
-        outputfn = TextBoxOuputFolder.Text & Path.DirectorySeparatorChar & ComboBoxOutputFileName.Text
+        outputfn = Path.GetFullPath(TextBoxOuputFolder.Text & Path.DirectorySeparatorChar & ComboBoxOutputFileName.Text)
         ' AppendText creates the file if it is missing and otherwise appends to it.
         sw = File.AppendText(outputfn)
         sw.NewLine = vbCrLf
 
         For i = 0 To myarray.GetUpperBound(0)
-            If myarray(i) = Path.GetFullPath(outputfn) Then Continue For
+            If myarray(i) = outputfn Then Continue For
             Try
                 sr = File.OpenText(myarray(i))
                 ' ReadLine drops each line ending and WriteLine adds CRLF. Output lines always end in
