@@ -67,12 +67,12 @@ Public Class Form1
         End If
         If ComboBoxBinaryText.Text = "Binary file" Then
             ' Reading and writing binary data.
-            AsssembleBinaryFile()
+            AssembleBinaryFile()
         End If
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
     End Sub
 
-    Private Sub AsssembleBinaryFile()
+    Private Sub AssembleBinaryFile()
         Dim fs1, outputfs As FileStream
         Dim i As Integer
         Dim bytesRead, BytesToRead As Integer
