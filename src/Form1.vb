@@ -7,7 +7,7 @@ Public Class Form1
     ''' Full paths of the files to join, in join order. Nothing means no files are selected, and
     ''' both assemble methods then do nothing.
     ''' </summary>
-    Private myarray() As String
+    Private filenames() As String
 
     Public Sub New()
         MyBase.New()
@@ -26,7 +26,7 @@ Public Class Form1
         rc = FolderBrowserDialog1.ShowDialog()
 
         If rc = Windows.Forms.DialogResult.OK Then
-            myarray = Nothing
+            filenames = Nothing
             Labelnumber.Text = ""
             TextBoxFiles.Text = ""
             s = FolderBrowserDialog1.SelectedPath
@@ -79,7 +79,7 @@ Public Class Form1
         Dim arr() As Byte
 
         ' Checked before opening the output, so an empty list leaves no output file behind.
-        If myarray Is Nothing Then Exit Sub
+        If filenames Is Nothing Then Exit Sub
         ' Append mode adds to an existing output file instead of replacing it. Running twice gives
         ' the joined data twice.
         outputfs = New FileStream(TextBoxOuputFolder.Text & Path.DirectorySeparatorChar & ComboBoxOutputFileName.Text, FileMode.Append)
@@ -87,15 +87,15 @@ Public Class Form1
         ' Write data to the file using a BinaryWriter object. 
         Dim outputBinFile As New BinaryWriter(outputfs)
 
-        For i = 0 To myarray.GetUpperBound(0)
+        For i = 0 To filenames.GetUpperBound(0)
             ' The output file is not joined into itself.
-            If myarray(i) = outputfs.Name Then Continue For
+            If filenames(i) = outputfs.Name Then Continue For
             Try
                 ' A missing file is reported and skipped, and the remaining files are still
                 ' joined.
-                If File.Exists(myarray(i)) Then
+                If File.Exists(filenames(i)) Then
                     ' Create the file stream to read.
-                    fs1 = File.Open(myarray(i), FileMode.Open, FileAccess.Read, FileShare.Read)
+                    fs1 = File.Open(filenames(i), FileMode.Open, FileAccess.Read, FileShare.Read)
 
                     ' Read the contents of the file into a byte array. 
                     arr = New Byte(4096) {}
@@ -110,7 +110,7 @@ Public Class Form1
                     Loop
                     fs1.Close()
                 Else
-                    MsgBox("File " & myarray(i) & " do not exist.")
+                    MsgBox("File " & filenames(i) & " do not exist.")
                 End If
 
             Catch ex As Exception
@@ -131,16 +131,16 @@ Public Class Form1
         Dim sw As StreamWriter
         Dim outputfn As String
 
-        If myarray Is Nothing Then Exit Sub
+        If filenames Is Nothing Then Exit Sub
         outputfn = Path.GetFullPath(TextBoxOuputFolder.Text & Path.DirectorySeparatorChar & ComboBoxOutputFileName.Text)
         ' AppendText creates the file if it is missing and otherwise appends to it.
         sw = File.AppendText(outputfn)
         sw.NewLine = vbCrLf
 
-        For i = 0 To myarray.GetUpperBound(0)
-            If myarray(i) = outputfn Then Continue For
+        For i = 0 To filenames.GetUpperBound(0)
+            If filenames(i) = outputfn Then Continue For
             Try
-                sr = File.OpenText(myarray(i))
+                sr = File.OpenText(filenames(i))
                 ' ReadLine drops each line ending and WriteLine adds CRLF. Output lines always end in
                 ' CRLF, including a last line that had no ending.
                 Do While sr.Peek() >= 0
@@ -172,13 +172,13 @@ Public Class Form1
         Else
             copyfrom = " /A"
         End If
-        texttowrite = "copy """ & myarray(0) & """"
-        For i = 1 To myarray.Length - 1
-            If myarray(i) = outputfn Then GoTo lab1
-            If File.Exists(myarray(i)) Then
-                texttowrite = texttowrite & copyfrom & " + """ & myarray(i) & """"
+        texttowrite = "copy """ & filenames(0) & """"
+        For i = 1 To filenames.Length - 1
+            If filenames(i) = outputfn Then GoTo lab1
+            If File.Exists(filenames(i)) Then
+                texttowrite = texttowrite & copyfrom & " + """ & filenames(i) & """"
             Else
-                MsgBox("File " & vbCrLf & myarray(i) & vbCrLf & "do not exist", MsgBoxStyle.Critical)
+                MsgBox("File " & vbCrLf & filenames(i) & vbCrLf & "do not exist", MsgBoxStyle.Critical)
                 Exit Sub
             End If
 lab1:
@@ -216,13 +216,13 @@ lab1:
         sfi = dir.GetFiles(ComboBoxTextPattern.Text)
         ' When nothing matches, the previous list is kept.
         If sfi.Length = 0 Then Exit Sub
-        myarray = Nothing
-        ReDim myarray(sfi.Length - 1)
+        filenames = Nothing
+        ReDim filenames(sfi.Length - 1)
 
         i = 0
         For Each fi In sfi
             fullpath = fi.FullName
-            myarray(i) = fullpath
+            filenames(i) = fullpath
             i = i + 1
         Next
 
@@ -235,16 +235,16 @@ lab1:
 
         TextBoxFiles.Text = ""
         i = 0
-        If myarray Is Nothing = False Then
+        If filenames Is Nothing = False Then
             ' The list is sorted in place, so files are joined in path order, not in the order
             ' they were picked or dropped.
-            System.Array.Sort(myarray)
-            Labelnumber.Text = "Number of files " & myarray.Length
-            For i = 0 To myarray.Length - 1
+            System.Array.Sort(filenames)
+            Labelnumber.Text = "Number of files " & filenames.Length
+            For i = 0 To filenames.Length - 1
                 ' Mid is 1-based and LastIndexOf is 0-based. For "c:\data\a.000", nn = 7 and Mid
                 ' from 9 gives "a.000".
-                nn = myarray(i).LastIndexOf(Path.DirectorySeparatorChar)
-                TextBoxFiles.AppendText(Mid(myarray(i), nn + 2) & vbCrLf)
+                nn = filenames(i).LastIndexOf(Path.DirectorySeparatorChar)
+                TextBoxFiles.AppendText(Mid(filenames(i), nn + 2) & vbCrLf)
             Next
         End If
 
@@ -262,10 +262,10 @@ lab1:
         OpenFileDialog1.Multiselect = True
 
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            myarray = Nothing
+            filenames = Nothing
             TextBoxFiles.Text = ""
             ' Dialog picks replace the list. Cancelling keeps the current list.
-            myarray = OpenFileDialog1.FileNames
+            filenames = OpenFileDialog1.FileNames
 
         End If
         UpdatefileList()
@@ -285,21 +285,21 @@ lab1:
 
     Private Sub TextBoxFiles_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles TextBoxFiles.DragDrop
         Dim DroppedThing() As String
-        Dim myarraylen, nn As Integer
+        Dim filenameslen, nn As Integer
 
         DroppedThing = CType(e.Data.GetData(DataFormats.FileDrop), String())
-        If myarray Is Nothing Then
-            myarray = DroppedThing
+        If filenames Is Nothing Then
+            filenames = DroppedThing
             ' Mid(s, 1, nn) keeps the nn characters before the last separator: "c:\data\a.000"
             ' gives "c:\data". The output folder is set only on the first drop into an empty list.
             nn = DroppedThing(0).LastIndexOf(Path.DirectorySeparatorChar)
             TextBoxOuputFolder.Text = Mid(DroppedThing(0), 1, nn)
         Else
-            myarraylen = myarray.Length
+            filenameslen = filenames.Length
             ' Drops are appended to the list and duplicates are kept, so a file dropped twice is
             ' joined twice.
-            ReDim Preserve myarray(myarray.Length + DroppedThing.Length - 1)
-            DroppedThing.CopyTo(myarray, myarraylen)
+            ReDim Preserve filenames(filenames.Length + DroppedThing.Length - 1)
+            DroppedThing.CopyTo(filenames, filenameslen)
         End If
 
 
@@ -308,7 +308,7 @@ lab1:
 
     Private Sub Buttonclear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Buttonclear.Click
         ' Nothing is the empty state that the assemble methods test for.
-        myarray = Nothing
+        filenames = Nothing
         Labelnumber.Text = "Number of files 0"
         TextBoxFiles.Text = ""
     End Sub
