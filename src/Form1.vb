@@ -75,7 +75,7 @@ Public Class Form1
     Private Sub AssembleBinaryFile()
         Dim fs1, outputfs As FileStream
         Dim i As Integer
-        Dim bytesRead, BytesToRead As Integer
+        Dim bytesRead As Integer
         Dim arr() As Byte
 
         ' Checked before opening the output, so an empty list leaves no output file behind.
@@ -99,14 +99,14 @@ Public Class Form1
 
                     ' Read the contents of the file into a byte array. 
                     arr = New Byte(4096) {}
-                    BytesToRead = fs1.Read(arr, 0, 4096)
+                    bytesRead = fs1.Read(arr, 0, 4096)
                     ' Read returns 0 only at end of file. A short read is still written and the
                     ' loop goes on.
-                    Do While (BytesToRead > 0)
+                    Do While (bytesRead > 0)
 
                         ' Copy the contents to another file.
-                        outputBinFile.Write(arr, 0, BytesToRead)
-                        BytesToRead = fs1.Read(arr, 0, 4096)
+                        outputBinFile.Write(arr, 0, bytesRead)
+                        bytesRead = fs1.Read(arr, 0, 4096)
                     Loop
                     fs1.Close()
                 Else
