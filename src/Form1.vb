@@ -158,7 +158,7 @@ Public Class Form1
     End Sub
 
     Private Sub CopyWithBatch()
-        Dim basepath, fullpath, texttowrite, outputfn As String, nnn As Integer
+        Dim basepath, fullpath, texttowrite, outputfn As String
         Dim i As Integer, copyfrom As String
         basepath = Application.ExecutablePath
 
@@ -196,7 +196,7 @@ lab1:
         If File.Exists(outputfn) Then
             File.Delete(outputfn)
         End If
-        nnn = Shell(fullpath, AppWinStyle.NormalFocus, True)
+        Shell(fullpath, AppWinStyle.NormalFocus, True)
     End Sub
 
 
